@@ -229,8 +229,9 @@ Public Class Occult_Shot
         Dim DEC = Telescopio.Declination
         DEC_D = Fix(DEC)
         Dim Resto_DEC As Double = (DEC - DEC_D) * 60
-        ' Minutes and seconds print unsigned and the sign stays on the degrees. For -12.5 the
-        ' degrees are -12 and the remainder -30 shows as 30, giving "-12° 30' 00"".
+        ' Minutes and seconds print unsigned and the sign stands before the degrees' zeros. For
+        ' -12.5 the degrees are -12 and the remainder -30 shows as 30, giving "-12° 30' 00"", and
+        ' -0.5 gives "-00° 30' 00"".
         If DEC < 0 Then
             Resto_DEC = Abs(Resto_DEC)
         End If
@@ -241,7 +242,7 @@ Public Class Occult_Shot
         bxRA.Clear()
         bxDEC.Clear()
         bxRA.AppendText(Pd(RA_D, 2) & "h " & Pd(RA_m, 2) & "' " & Pd(RA_s, 2) & """")
-        bxDEC.AppendText(Pd(DEC_D, 3) & "° " & Pd(DEC_m, 2) & "' " & Pd(DEC_s, 2) & """")
+        bxDEC.AppendText(If(DEC < 0, "-" & Pd(Abs(DEC_D), 2), Pd(DEC_D, 3)) & "° " & Pd(DEC_m, 2) & "' " & Pd(DEC_s, 2) & """")
 
         bxDia.Clear()
         bxHora.Clear()
@@ -250,13 +251,14 @@ Public Class Occult_Shot
         bxDia.AppendText(Date.Now.ToString("yyyy-MM-dd"))
         bxHora.AppendText(Date.Now.ToString("HH:mm:ss"))
         ' TimeOfDay drops fractions of a second and, like TimeValue, sits on the same base date,
-        ' so this matches on any tick inside the scheduled second. With the one-second timer, that
-        ' second comes once a day.
-        If Programado And (Hora_Programada = TimeOfDay) Then
+        ' so this matches on a tick inside the scheduled second or, when the timer skipped that
+        ' second, inside the next one. Programado is cleared before the shot, so that the ticks
+        ' during the exposure don't start it again.
+        If Programado And (Hora_Programada <= TimeOfDay) And (TimeOfDay <= Hora_Programada.AddSeconds(1)) Then
+            Programado = False
             Programar.Enabled = False
             Programar.BackColor = Color.LightCoral
             Fotografia()
-            Programado = False
             Foto.Enabled = True
             Foto.BackColor = Color.LightGreen
             Programar.Enabled = True

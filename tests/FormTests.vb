@@ -54,6 +54,17 @@ Public Class FormTests
     End Sub
 
     <Fact>
+    Public Sub DeclinationShowsItsSignBeforeTheZeros()
+        For Each Shown In {(DEC:="-5.5", Text:="-05° 30' 00"""), (DEC:="-0.5", Text:="-00° 30' 00"""), (DEC:="41.27", Text:="041° 16' 12""")}
+            Dim F = NewForm(Saved(0, 1, 1, 0), DEC:=Shown.DEC)
+            F.Show()
+            Assert.True(WaitFor(Function() Find(Of TextBox)(F, "bxDEC").Text <> ""))
+            Assert.Equal(Shown.Text, Find(Of TextBox)(F, "bxDEC").Text)
+            F.Hide()
+        Next
+    End Sub
+
+    <Fact>
     Public Sub GrabarSavesTheSettingsReconnectsAndShowsFotos()
         Dim F = NewForm(Saved(0, 1, 1, 0))
         F.Show()
@@ -150,6 +161,19 @@ Public Class FormTests
         Assert.False(Find(Of Button)(F, "Foto").Enabled)
         Assert.True(WaitFor(Function() Shots().Length > 0 AndAlso Find(Of Button)(F, "Foto").Enabled, 6))
         Assert.Equal("Imagen_" & Time.ToString("yyyyMMdd-HHmmss") & ".FIT", IO.Path.GetFileName(Assert.Single(Shots())))
+        F.Hide()
+    End Sub
+
+    <Fact>
+    Public Sub ProgShootsOnTheTickAfterASkippedSecond()
+        Dim F = NewForm(Saved(0, 1, 1, 0))
+        F.Show()
+        Dim Time = Schedule(F, Date.Now.AddSeconds(2))
+        Find(Of Button)(F, "Programar").PerformClick()
+        ' No tick runs while the thread sleeps through the scheduled second.
+        Threading.Thread.Sleep(Time.AddSeconds(1.1) - Date.Now)
+        Assert.True(WaitFor(Function() Shots().Length > 0 AndAlso Find(Of Button)(F, "Foto").Enabled, 4))
+        Assert.Single(Shots())
         F.Hide()
     End Sub
 
