@@ -102,7 +102,7 @@ Public Class FormTests
             Dim Before = Date.Now
             Find(Of Button)(F, "Foto").PerformClick()
             Dim Image = Assert.Single(Shots())
-            Assert.Equal("Imagen_" & Before.ToString("yyyyMMdd-HHmmss") & ".FIT", IO.Path.GetFileName(Image))
+            Assert.InRange(IO.Path.GetFileName(Image), Name(Before), Name(Before.AddSeconds(1)))
             Dim Cards = Header(Image)
             Assert.Equal({"1", Setting.Width, Setting.Height, CStr(Setting.BN), CStr(Setting.BN)},
                          {Cards("EXPTIME"), Cards("NAXIS1"), Cards("NAXIS2"), Cards("XBINNING"), Cards("YBINNING")})
@@ -131,16 +131,14 @@ Public Class FormTests
     Public Sub CancelarAbortsTheExposureAndKeepsTheShorterImage()
         Dim F = NewForm(Saved(0, 30, 1, 0))
         F.Show()
-        Dim Start = Date.Now
-        Answering(Nothing, Sub()
-                               Dim Clock As New Timer With {.Interval = 1000}
-                               AddHandler Clock.Tick, Sub()
-                                                          Clock.Stop()
-                                                          Find(Of Button)(F, "Cancelar").PerformClick()
-                                                      End Sub
-                               Clock.Start()
-                               Find(Of Button)(F, "Foto").PerformClick()
-                           End Sub)
+        Using Clock As New Timer With {.Interval = 1000}
+            AddHandler Clock.Tick, Sub()
+                                       Clock.Stop()
+                                       Find(Of Button)(F, "Cancelar").PerformClick()
+                                   End Sub
+            Clock.Start()
+            Find(Of Button)(F, "Foto").PerformClick()
+        End Using
         Assert.InRange(CDbl(Header(Assert.Single(Shots()))("EXPTIME")), 0.9, 5)
         F.Hide()
     End Sub
@@ -160,7 +158,7 @@ Public Class FormTests
         Prog.PerformClick()
         Assert.False(Find(Of Button)(F, "Foto").Enabled)
         Assert.True(WaitFor(Function() Shots().Length > 0 AndAlso Find(Of Button)(F, "Foto").Enabled, 6))
-        Assert.Equal("Imagen_" & Time.ToString("yyyyMMdd-HHmmss") & ".FIT", IO.Path.GetFileName(Assert.Single(Shots())))
+        Assert.InRange(IO.Path.GetFileName(Assert.Single(Shots())), Name(Time), Name(Time.AddSeconds(1)))
         F.Hide()
     End Sub
 

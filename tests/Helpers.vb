@@ -35,6 +35,11 @@ Module Helpers
         Return CType(F.Controls.Find(Name, True)(0), T)
     End Function
 
+    ' The name the form gives an image started at that second.
+    Public Function Name(ByVal At As Date) As String
+        Return "Imagen_" & At.ToString("yyyyMMdd-HHmmss") & ".FIT"
+    End Function
+
     Public Function Shots() As String()
         Return IO.Directory.GetFiles(Folder, "Imagen_*.FIT")
     End Function
