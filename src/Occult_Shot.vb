@@ -156,6 +156,7 @@ Public Class Occult_Shot
     End Sub
 
     Private Sub Occult_Shot_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        Desconecta_devices()
         End
     End Sub
 
@@ -314,10 +315,11 @@ Public Class Occult_Shot
             End If
             Camara.SaveImage(Fecha_nombre_archivo)
         Catch ex As Exception
+            MsgBox("ERROR: No se ha podido hacer o guardar la imagen: " & ex.Message)
         End Try
 
-        ' This runs even when the exposure or save threw, because the catch above is empty, so
-        ' tracking is restarted after every attempt.
+        ' This runs even when the exposure or save threw, because the catch above only reports
+        ' the error, so tracking is restarted after every attempt.
         Cancelar.Enabled = False
         If Telescopio.CanSetTracking Then
             If Not Telescopio.Tracking Then
@@ -369,6 +371,7 @@ Public Class Occult_Shot
 
     'Finalizar programa
     Private Sub Finalizar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Finalizar.Click
+        Desconecta_devices()
         End
     End Sub
 

@@ -117,12 +117,20 @@ Public Class FormTests
     End Sub
 
     <Fact>
-    Public Sub FotoWarnsWhenTheMountCannotStopAndStillShoots()
+    Public Sub FotoWarnsWhenTheMountCannotStopAndReportsAFailedSave()
         Dim F = NewForm(Saved(0, 1, 1, 0), CanSetTracking:="false")
         F.Show()
         Assert.Equal({"WARNING: La montura no permite parar los motores. Párelos manualmente.",
                       "WARNING: La montura no permite arrancar los motores. Arránquelos manualmente."},
                      Dismissing(AddressOf Find(Of Button)(F, "Foto").PerformClick))
+        Assert.Single(Shots())
+        ' Folders in the way of the next seconds' names make the save fail.
+        Dim Blocked = Enumerable.Range(0, 3).Select(Function(i) Folder & "/" & Name(Date.Now.AddSeconds(i))).ToList()
+        Blocked.ForEach(AddressOf IO.Directory.CreateDirectory)
+        Dim Messages = Dismissing(AddressOf Find(Of Button)(F, "Foto").PerformClick)
+        Blocked.ForEach(Sub(D) IO.Directory.Delete(D))
+        Assert.Equal(3, Messages.Count)
+        Assert.StartsWith("ERROR: No se ha podido hacer o guardar la imagen: ", Messages(1))
         Assert.Single(Shots())
         F.Hide()
     End Sub
