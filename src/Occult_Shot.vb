@@ -179,10 +179,7 @@ Public Class Occult_Shot
         End If
         MyIniFile.WriteValue("Driver", "Telescopio", Interfaz)
 
-        ' Camara holds the selected index only until Conecta_devices below replaces it with the
-        ' camera object.
-        Camara = Imager.SelectedIndex
-        If Camara = 0 Then
+        If Imager.SelectedIndex = 0 Then
             MyIniFile.WriteValue("Imagen", "Camara", "0")
         Else
             MyIniFile.WriteValue("Imagen", "Camara", "1")
